@@ -8,6 +8,7 @@ Namespace ASP
     <System.Runtime.CompilerServices.CompilerGlobalScope()>
     Partial Public Class op_insuranceselector_aspx
         Inherits Global.OP_Default
+        Implements System.Web.SessionState.IRequiresSessionState
 
         ''' <summary>
         ''' These are shared by every instance of the page. The first constructor fills them, and
