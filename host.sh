@@ -28,9 +28,9 @@ stop_db() {
     runuser -u postgres -- "$PGBIN/pg_ctl" -D "$1" -m fast stop >/dev/null || true
 }
 
-# serve RUN_DIR HTTP_PORT PG_PORT: deploys the site into RUN_DIR/site, starts fastcgi-mono-server4 and nginx
+# serve RUN_DIR HTTP_PORT FASTCGI_PORT PG_PORT: deploys the site into RUN_DIR/site, starts fastcgi-mono-server4 and nginx
 serve() {
-    local run=$1 port=$2 pgport=$3 fcgi=$(($2 + 1))
+    local run=$1 port=$2 fcgi=$3 pgport=$4
     rm -rf "$run/site" && mkdir -p "$run/site/Stubs" "$run/site/Scripts" "$run/site/bin"
     cp -r "$ROOT/src/bin" "$ROOT/src/OP" "$ROOT/src/PrecompiledApp.config" "$run/site/"
     sed "s/Port=5432/Port=$pgport/" "$ROOT/src/web.config" > "$run/site/web.config"
