@@ -6,17 +6,21 @@ Namespace Cylaza.Mediware.CAS.Domain
     Friend Module DataAccess
         Friend Function GetDataTable(ByVal sql As String, ByVal ParamArray nameValues() As Object) As DataTable
             Dim _dt As New DataTable
-            Using _con As New NpgsqlConnection(ConfigurationManager.ConnectionStrings("CAS").ConnectionString), _adapter As New NpgsqlDataAdapter(CreateCommand(sql, _con, nameValues))
+            Using _con As NpgsqlConnection = NewConnection(), _adapter As New NpgsqlDataAdapter(CreateCommand(sql, _con, nameValues))
                 _adapter.Fill(_dt)
             End Using
             Return _dt
         End Function
 
         Friend Function ExecuteNonQuery(ByVal sql As String, ByVal ParamArray nameValues() As Object) As Integer
-            Using _con As New NpgsqlConnection(ConfigurationManager.ConnectionStrings("CAS").ConnectionString)
+            Using _con As NpgsqlConnection = NewConnection()
                 _con.Open()
                 Return CreateCommand(sql, _con, nameValues).ExecuteNonQuery()
             End Using
+        End Function
+
+        Private Function NewConnection() As NpgsqlConnection
+            Return New NpgsqlConnection(ConfigurationManager.ConnectionStrings("CAS").ConnectionString)
         End Function
 
         Private Function CreateCommand(ByVal sql As String, ByVal con As NpgsqlConnection, ByVal nameValues() As Object) As NpgsqlCommand
