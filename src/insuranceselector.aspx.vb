@@ -88,7 +88,7 @@ Partial Class OP_Default
         Dim _genFn As New GenFunction
         Dim _returnStatus As Boolean = 0
         Dim _ibPfdate As Date = Nothing
-        Dim _ibTo As Date = Nothing
+        Dim _ibTo As Date = Date.MaxValue
         Dim _dt As New DataTable
         _dt = _op.CheckInsDate(paramData("insslno").ToString())
         If _dt.Rows(0)("INS_SLNO").ToString().Trim.Length > 0 Then
@@ -98,7 +98,7 @@ Partial Class OP_Default
             If IsDBNull(_dt.Rows(0)("IND_PTO")) = False Then
                 _ibTo = _dt.Rows(0)("IND_PTO")
             End If
-            If IsDBNull(_dt.Rows(0)("IND_PFDATE")) = False And IsDBNull(_dt.Rows(0)("IND_PTO")) = False Then
+            If IsDBNull(_dt.Rows(0)("IND_PFDATE")) = False Or IsDBNull(_dt.Rows(0)("IND_PTO")) = False Then
                 If _ibPfdate > _ibTo Or _ibTo < Date.Now Or _ibPfdate > Date.Now Then
                     _returnStatus = False
                 Else

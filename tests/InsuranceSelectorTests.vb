@@ -75,7 +75,7 @@ Public Class InsuranceSelectorTests
         Assert.Equal("{""d"":false}", PageMethod("CheckInsDate", "insslno", AddInsurance(5, 1)))
         Assert.Equal("{""d"":false}", PageMethod("CheckInsDate", "insslno", AddInsurance(-10, -1)))
         Assert.Equal("{""d"":false}", PageMethod("CheckInsDate", "insslno", AddInsurance(1, 10)))
-        Assert.Equal("{""d"":true}", PageMethod("CheckInsDate", "insslno", AddInsurance(Nothing, -1)))
+        Assert.Equal("{""d"":false}", PageMethod("CheckInsDate", "insslno", AddInsurance(Nothing, -1)))
         Assert.Equal("{""d"":false}", PageMethod("CheckInsDate", "insslno", "0"))
     End Sub
 
