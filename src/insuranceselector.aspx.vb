@@ -71,8 +71,8 @@ Partial Class OP_Default
     Public Shared Function ChangeIns(paramData As Dictionary(Of String, String)) As Boolean
         Dim _opbill As New OPBillBLL
         Dim _ipBill As New IpDischargeBillBLL
-        Dim _returnStatus As Boolean = 0
-        Dim _status As Boolean = 0
+        Dim _returnStatus As Boolean = False
+        Dim _status As Boolean = False
         If paramData("module") = "IP" Then
             _status = _ipBill.GetProcedureInsurance(paramData("ipno").ToString(), paramData("ptno").ToString(), paramData("mhcode").ToString(), paramData("sccode").ToString(), paramData("insslno").ToString(), "", paramData("callfrom").ToString())
         Else
@@ -86,7 +86,7 @@ Partial Class OP_Default
     Public Shared Function CheckInsDate(paramData As Dictionary(Of String, String)) As Boolean
         Dim _op As New OPBillBLL
         Dim _genFn As New GenFunction
-        Dim _returnStatus As Boolean = 0
+        Dim _returnStatus As Boolean = False
         Dim _ibPfdate As Date = Nothing
         Dim _ibTo As Date = Date.MaxValue
         Dim _dt As New DataTable
