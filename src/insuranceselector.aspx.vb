@@ -21,7 +21,7 @@ Partial Class OP_Default
     'Show the insurance list
     Private Sub GetInsurancelist(ByVal ptno As String, ByVal mhcode As String)
         Dim _opbill As New OPBillBLL
-        Dim _dt As New DataTable
+        Dim _dt As DataTable
         Dim _dttemp As DataTable
         _dt = _opbill.GetInsuranceList(ptno, mhcode)
         If _dt.Rows.Count > 0 Then
@@ -71,25 +71,22 @@ Partial Class OP_Default
     Public Shared Function ChangeIns(paramData As Dictionary(Of String, String)) As Boolean
         Dim _opbill As New OPBillBLL
         Dim _ipBill As New IpDischargeBillBLL
-        Dim _returnStatus As Boolean = False
         Dim _status As Boolean = False
         If paramData("module") = "IP" Then
             _status = _ipBill.GetProcedureInsurance(paramData("ipno").ToString(), paramData("ptno").ToString(), paramData("mhcode").ToString(), paramData("sccode").ToString(), paramData("insslno").ToString(), "", paramData("callfrom").ToString())
         Else
             _status = _opbill.ChangeInsurance(paramData("ptno").ToString(), paramData("mhcode").ToString(), paramData("vscslno").ToString(), paramData("sccode").ToString(), paramData("docode").ToString(), paramData("insslno").ToString())
         End If
-        _returnStatus = _status
-        Return _returnStatus
+        Return _status
     End Function
 
     <WebMethod()>
     Public Shared Function CheckInsDate(paramData As Dictionary(Of String, String)) As Boolean
         Dim _op As New OPBillBLL
-        Dim _genFn As New GenFunction
         Dim _returnStatus As Boolean = False
         Dim _ibPfdate As Date = Nothing
         Dim _ibTo As Date = Date.MaxValue
-        Dim _dt As New DataTable
+        Dim _dt As DataTable
         _dt = _op.CheckInsDate(paramData("insslno").ToString())
         If _dt.Rows(0)("INS_SLNO").ToString().Trim.Length > 0 Then
             If IsDBNull(_dt.Rows(0)("IND_PFDATE")) = False Then
@@ -113,9 +110,9 @@ Partial Class OP_Default
     'Change Radio Button checked(EHAT-18)
     Protected Sub rptinsurancelist_ItemDataBound(sender As Object, e As RepeaterItemEventArgs) Handles rptinsurancelist.ItemDataBound
         If e.Item.ItemType = ListItemType.Item Or e.Item.ItemType = ListItemType.AlternatingItem Then
-            Dim _hdnInsslno As New HtmlInputHidden
+            Dim _hdnInsslno As HtmlInputHidden
             _hdnInsslno = rptinsurancelist.Controls(rptinsurancelist.Controls.Count - 1).FindControl("hdninsslno")
-            Dim _radioSelect As New HtmlInputRadioButton
+            Dim _radioSelect As HtmlInputRadioButton
             _radioSelect = rptinsurancelist.Controls(rptinsurancelist.Controls.Count - 1).FindControl("radselect")
             If _hdnInsslno.Value = hidPrevinsslno.Value Then
                 _radioSelect.Checked = True
